@@ -165,10 +165,12 @@ Public Class Form1
             ' Opening the key writable needs administrator rights. If the key is missing, GetValue
             ' is called on Nothing and throws, so the message below is shown and creation still
             ' goes ahead.
-            Dim creationFrequencyValue As Object = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows NT\CurrentVersion\SystemRestore", True).GetValue("SystemRestorePointCreationFrequency")
+            Dim systemRestoreKey As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows NT\CurrentVersion\SystemRestore", True)
+            Dim creationFrequencyValue As Object = systemRestoreKey.GetValue("SystemRestorePointCreationFrequency")
+            systemRestoreKey.Close()
             If creationFrequencyValue = "0" Then
 
-            ElseIf creationFrequencyValue = "N" Then
+            ElseIf creationFrequencyValue IsNot Nothing Then
                 ' A DWORD of 0 lifts Windows' minimum interval between restore points, so creation
                 ' is not skipped when a recent point exists.
                 My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows NT\CurrentVersion\SystemRestore", "SystemRestorePointCreationFrequency", "0", Microsoft.Win32.RegistryValueKind.DWord)
@@ -193,8 +195,8 @@ Public Class Form1
 
     Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
         Me.Cursor = Cursors.WaitCursor
-        Dim objWMIService As Object = GetObject("winmgmts:\\.\root\default:Systemrestore")
         Try
+            Dim objWMIService As Object = GetObject("winmgmts:\\.\root\default:Systemrestore")
             If Not objWMIService Is Nothing Then
                 Progress.Value = 45
                 Label2.Text = "Generating Restore Point, Please Wait."
@@ -211,9 +213,9 @@ Public Class Form1
                 Progress.Value = 100
                 Label2.Text = "Restore Point Successfully Generated At " & Now.ToShortTimeString
             Else
+                Timer1.Enabled = False
                 MsgBox("There was a problem creating a Restore Point. Check your settings and try again")
                 Me.Cursor = Cursors.Default
-                Timer1.Enabled = False
                 Progress.Value = 0
                 Progress.Visible = False
             End If
@@ -223,7 +225,7 @@ Public Class Form1
             Form2.Show()
             Me.Hide()
             ' The tick must run only once. The call above blocks the UI thread, so no second tick
-            ' can start before the timer is disabled here or below.
+            ' can start before the timer is disabled here, below or ahead of the error box above.
             Timer1.Enabled = False
             Me.Cursor = Cursors.Default
             Progress.Value = 0

@@ -91,6 +91,26 @@ Public Class Form1Tests
         End Using
     End Sub
 
+    ' The record being a folder makes the point fail with a non-zero code; the error box is modal.
+    <Fact>
+    Public Sub AFailedPointStopsTheTimerBeforeItsErrorBox()
+        Directory.CreateDirectory(points)
+        Dim timerOnWhileBoxShown As Boolean? = Nothing
+        Using form As New Form1(), closer As New Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
+                                            timerOnWhileBoxShown = form.Timer1.Enabled
+                                            box.Close()
+                                        Next
+                                    End Sub
+            closer.Start()
+            form.Show()
+            RunTick(form)
+            Assert.False(timerOnWhileBoxShown)
+            Assert.True(form.Label4.Enabled AndAlso form.Label5.Enabled)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub MinimizeAndCloseWorkOnceEnabled()
         Dim form As New Form1()
